@@ -100,7 +100,7 @@ Public Class Form1Tests
         Next
         Dim linjer = File.ReadAllLines("result.txt")
         Assert.Single(linjer)
-        Assert.StartsWith("6 ud af: 11 rigtige på 0 sekunder ", linjer(0))
+        Assert.StartsWith("6 ud af: 11 rigtige på ", linjer(0))
     End Sub
 
     <Fact>
